@@ -1,0 +1,21 @@
+Namespace Common
+Class Forms
+
+    ' Static references to our forms, so can access each others
+    ' public members/functions, etc.
+    Friend Shared Main As PR.Forms.Main
+    Friend Shared About As PR.Forms.About
+
+    ''' <summary>
+    ''' Show the about form.
+    ''' </summary>
+    Friend Shared Sub ShowAbout()
+
+        ' A new About form is built on each call and shown modally, owned by Main.
+        About = New PR.Forms.About()
+        About.ShowDialog(Main)
+
+    End Sub
+
+End Class
+End Namespace
