@@ -1,5 +1,4 @@
 Imports System.IO.Path
-Imports System.Windows.Forms
 Imports System.Windows.Forms.Application
 Imports PR.Common.Language
 Imports PR.Common.Messages

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports PR.Common
-Imports PR.Utility
 
 Namespace Forms
 Partial Class Language

@@ -43,7 +43,7 @@ Friend Class Serializer
                 End Using
             Else
                 Dim settings As New JsonSerializerSettings With {.TypeNameHandling = TypeNameHandling.Auto, .DefaultValueHandling = DefaultValueHandling.Ignore}
-                Using reader As TextReader = File.OpenText(fileName)
+                Using reader As TextReader = IO.File.OpenText(fileName)
                     Return JsonConvert.DeserializeObject(Of T)(reader.ReadToEnd, settings)
                 End Using
             End If
@@ -84,7 +84,7 @@ Friend Class Serializer
         Try
             jsonSerializer.Formatting = If(formatted, Formatting.Indented, Formatting.None)
 
-            Using sw As TextWriter = File.CreateText(fileName)
+            Using sw As TextWriter = IO.File.CreateText(fileName)
                 Using writer As JsonWriter = New JsonTextWriter(sw)
                     jsonSerializer.Serialize(writer, value)
                 End Using
