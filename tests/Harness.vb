@@ -108,11 +108,15 @@ Friend Module Harness
 
   ''' <summary>Runs the program's own Sub Main; a test's WhenOpen answers what it shows.</summary>
   Friend Sub RunProgram()
-    ' Main takes a named mutex for the life of the process; the previous run's is freed first.
+    ' Main holds a named mutex until nothing refers to it: each run gets a thread, and so a stack,
+    ' of its own, and the previous run's mutex is collected first.
     GC.Collect()
     GC.WaitForPendingFinalizers()
     PR.Common.Forms.Main = Nothing
-    PR.Startup.Main(New String() {})
+    Dim program As New Threading.Thread(Sub() PR.Startup.Main(New String() {}))
+    program.SetApartmentState(Threading.ApartmentState.STA)
+    program.Start()
+    program.Join()
   End Sub
 
 End Module

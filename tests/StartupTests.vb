@@ -25,4 +25,19 @@ Public Class StartupTests
     Assert.Equal("English", PR.Common.Language.Active.Name)
   End Sub
 
+  <Fact>
+  Public Sub WithNoLanguageInstalledShowsTheErrorAndOpensNoWindow()
+    UseLanguages()
+    Dim caption As String = Nothing
+    WhenOpen("MessageBoxForm", Sub(box)
+                                 caption = box.Text
+                                 box.Close()
+                               End Sub)
+
+    RunProgram()
+
+    Assert.Equal(Application.ProductName, caption)
+    Assert.Null(PR.Common.Forms.Main)
+  End Sub
+
 End Class
