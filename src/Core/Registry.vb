@@ -46,9 +46,9 @@ Namespace Core
         Friend Shared Function WriteLocation(root As String, defaultPath As String, publicPath As String) As Boolean
             ' Show the step as in progress and pump messages so the form repaints before the
             ' registry work blocks the UI thread.
-            Forms.Main.picStep3_Progress_WritingRegistryData.Image = My.Resources.arrow_right_green
-            Forms.Main.labStep3_Progress_WritingRegistryData.ForeColor = SystemColors.ControlText
-            Forms.Main.Refresh()
+            Common.Forms.Main.picStep3_Progress_WritingRegistryData.Image = My.Resources.arrow_right_green
+            Common.Forms.Main.labStep3_Progress_WritingRegistryData.ForeColor = SystemColors.ControlText
+            Common.Forms.Main.Refresh()
             Application.DoEvents()
 
             Dim profilesDirectoryKeyName As String = "ProfilesDirectory"
@@ -86,7 +86,7 @@ Namespace Core
             End Try
 
             profileListKey.Close()
-            Forms.Main.picStep3_Progress_WritingRegistryData.Image = My.Resources.check
+            Common.Forms.Main.picStep3_Progress_WritingRegistryData.Image = My.Resources.check
             Return True
         End Function
 
