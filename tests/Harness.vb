@@ -115,8 +115,9 @@ Friend Module Harness
     PR.Common.Forms.Main = Nothing
     Dim program As New Threading.Thread(Sub() PR.Startup.Main(New String() {}))
     program.SetApartmentState(Threading.ApartmentState.STA)
+    program.IsBackground = True
     program.Start()
-    program.Join()
+    Assert.True(program.Join(TimeSpan.FromMinutes(1)), "The program did not end.")
   End Sub
 
 End Module

@@ -33,7 +33,7 @@ Friend Class Automation
         Enabled = ReadBoolean("Automate", "Enabled", False, "?")
         Silent = ReadBoolean("Automate", "Silent", False, "?")
         DisplayResultsTimer = ReadInteger("Automate", "DisplayResultsTimer", 5, "?")
-        NewLocation = ReadString("Profiles", "NewLocation", Nothing, "?")
+        NewLocation = ReadString("Profiles", "NewLocation", "", "?")
         LogFile = ReadString("Debug", "Log", PR.Common.Locations.File.AutomationLog, "?")
 
         ' Apply time for automation end.
