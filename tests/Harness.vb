@@ -113,11 +113,28 @@ Friend Module Harness
     GC.Collect()
     GC.WaitForPendingFinalizers()
     PR.Common.Forms.Main = Nothing
-    Dim program As New Threading.Thread(Sub() PR.Startup.Main(New String() {}))
+    ' An exception in the program or in a test's answer ends the program and fails the test,
+    ' instead of leaving Mono's exception dialog open or ending the test run.
+    Dim failure As Exception = Nothing
+    Dim fail As Action(Of Exception) = Sub(ex)
+                                         failure = ex
+                                         For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                           form.Close()
+                                         Next
+                                       End Sub
+    Dim program As New Threading.Thread(Sub()
+                                          AddHandler Application.ThreadException, Sub(sender, e) fail(e.Exception)
+                                          Try
+                                            PR.Startup.Main(New String() {})
+                                          Catch ex As Exception
+                                            fail(ex)
+                                          End Try
+                                        End Sub)
     program.SetApartmentState(Threading.ApartmentState.STA)
     program.IsBackground = True
     program.Start()
     Assert.True(program.Join(TimeSpan.FromMinutes(1)), "The program did not end.")
+    If failure IsNot Nothing Then Throw New InvalidOperationException("The program failed.", failure)
   End Sub
 
 End Module

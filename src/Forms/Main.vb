@@ -204,7 +204,7 @@ Friend Class Main
             PR.Common.Language.Apply(Me, Me.ToolTip, False)
 
             ' Update the shared strings for the main form
-            Me.labStep1_Body.Text = Me.labStep1_Body.Text.Replace("{1}", Me.TestedOSes)
+            Me.labStep1_Body.Text = Me.labStep1_Body.Text.Replace("{1}", Me.TestedOSes).Replace("{adminrights}", PR.Common.Language.Active.GetMessageString("Welcome.AdminRights.Unknown", "Please ensure Profile Relocator is running with admin rights otherwise the process may fail."))
 
             ' Display the current step again
             Me.ShowStep(Me._currentStep)
