@@ -93,4 +93,21 @@ Public Class WizardTests
     main.Close()
   End Sub
 
+  <Fact>
+  Public Sub BrowsePutsTheChosenFolderInTheTextBox()
+    SeedProfileRoot()
+    Dim main = ShowMain()
+    WhenOpen("DialogForm", Sub(dialog)
+                             Dim controls = dialog.Controls.Cast(Of Control).ToList()
+                             Dim tree = controls.OfType(Of TreeView).Single()
+                             tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(node) node.Text = "Personal")
+                             controls.OfType(Of Button).Single(Function(button) button.Text = "OK").PerformClick()
+                           End Sub)
+
+    main.cmdStep2_Location.PerformClick()
+
+    Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.Personal), main.txtStep2_Location.Text)
+    main.Close()
+  End Sub
+
 End Class
