@@ -39,7 +39,7 @@ Public Class LanguageTests
     Dim written As String = WriteHebrew()
     Dim hebrew As String = Path.Combine(UseLanguages(English, written, Path.ChangeExtension(written, "png")), "Hebrew; he-il.jso")
     Dim items As New List(Of PR.Controls.ImageComboItem)
-    Dim preselected, title As String
+    Dim preselected As String = Nothing, title As String = Nothing
     Dim direction As RightToLeft
     Globalization.CultureInfo.DefaultThreadCurrentUICulture = New Globalization.CultureInfo("he-IL")
     Try
@@ -134,6 +134,7 @@ Public Class LanguageTests
                       End Sub)
 
     Click(main.lnkAbout)
+    PR.Common.Forms.About.Dispose()
     main.Close()
 
     Assert.Equal("Hebrew", shown("language"))

@@ -97,7 +97,9 @@ Public Class WizardTests
   Public Sub BrowsePutsTheChosenFolderInTheTextBox()
     SeedProfileRoot()
     Dim main = ShowMain()
+    Dim browser As Form = Nothing
     WhenOpen("DialogForm", Sub(dialog)
+                             browser = dialog
                              Dim controls = dialog.Controls.Cast(Of Control).ToList()
                              Dim tree = controls.OfType(Of TreeView).Single()
                              tree.SelectedNode = tree.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(node) node.Text = "Personal")
@@ -107,6 +109,8 @@ Public Class WizardTests
     main.cmdStep2_Location.PerformClick()
 
     Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.Personal), main.txtStep2_Location.Text)
+    ' Owned dialogs left to the finalizer crash Mono at exit.
+    browser.Dispose()
     main.Close()
   End Sub
 
