@@ -15,7 +15,7 @@ Class About
         ' Keeps only the first four characters of the product version, so "1.00.5123.1" shows as
         ' "v1.00". A version shorter than four characters makes Substring throw.
         Me.labVersion.Text = "v" & Application.ProductVersion.Substring(0, 4)
-        ' Runs after Common.Language.Apply so that the {1} placeholder in the translated donation text is
+        ' Runs after Language.Apply so that the {1} placeholder in the translated donation text is
         ' also replaced with the product name.
         Me.labDonation.Text = Me.labDonation.Text.Replace("{1}", Application.ProductName)
 
