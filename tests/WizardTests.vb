@@ -1,16 +1,15 @@
 Public Class WizardTests
 
   ''' <summary>Agrees on step 1, types the location on step 2 and presses Next there.</summary>
-  Private Shared Function Relocate(main As PR.Forms.Main, location As String) As String
-    Dim log As String = LogMessages()
+  Private Shared Sub Relocate(main As PR.Forms.Main, location As String)
+    LogMessages()
     Assert.False(main.graBottom.Button2.Enabled)
     main.chkStep1_Agree.Checked = True
     Assert.True(main.graBottom.Button2.Enabled)
     main.graBottom.Button2.PerformClick()
     main.txtStep2_Location.Text = location
     main.graBottom.Button2.PerformClick()
-    Return log
-  End Function
+  End Sub
 
   <Fact>
   Public Sub RelocatesTheProfilesAndWritesTheRegistry()
