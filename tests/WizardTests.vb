@@ -1,13 +1,17 @@
 Public Class WizardTests
 
-  ''' <summary>Agrees on step 1, types the location on step 2 and presses Next there.</summary>
-  Private Shared Sub Relocate(main As PR.Forms.Main, location As String)
+  ''' <summary>
+  ''' Agrees on step 1, types the location on step 2 and presses Next there; twice, as a double click,
+  ''' queues a second press behind the first.
+  ''' </summary>
+  Private Shared Sub Relocate(main As PR.Forms.Main, location As String, Optional twice As Boolean = False)
     LogMessages()
     Assert.False(main.graBottom.Button2.Enabled)
     main.chkStep1_Agree.Checked = True
     Assert.True(main.graBottom.Button2.Enabled)
     main.graBottom.Button2.PerformClick()
     main.txtStep2_Location.Text = location
+    If twice Then main.BeginInvoke(New MethodInvoker(AddressOf main.graBottom.Button2.PerformClick))
     main.graBottom.Button2.PerformClick()
   End Sub
 
@@ -17,8 +21,9 @@ Public Class WizardTests
     Dim target As String = NewFolder()
     Dim main = ShowMain()
 
-    Relocate(main, target)
+    Relocate(main, target, twice:=True)
 
+    Assert.False(main.IsDisposed)
     Assert.Equal(3, main.CurrentStep)
     Assert.Equal("Profile Location Changed", main.labStep3_Title.Text)
     Assert.Equal(SystemColors.ControlText, main.labStep3_Progress_WritingRegistryData.ForeColor)

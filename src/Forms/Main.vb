@@ -241,14 +241,14 @@ Friend Class Main
                     ' closes after the end timer.
                     If PR.Core.Main.CanBeginProfileChange() Then
 
-                        ' Move to the final progress step
-                        Me.CurrentStep += 1
-
                         ' Disable the buttons
                         Me.graBottom.Button2.Enabled = False
-                        ' Both buttons stay disabled while BeginProfileChange runs on this thread,
-                        ' so neither can be clicked mid-change.
+                        ' Both buttons stay disabled while the step change's DoEvents and
+                        ' BeginProfileChange run on this thread, so neither can be clicked mid-change.
                         Me.graBottom.Button1.Enabled = False
+
+                        ' Move to the final progress step
+                        Me.CurrentStep += 1
 
                         ' Change the profile location
                         stepContinue = PR.Core.Main.BeginProfileChange
