@@ -24,9 +24,9 @@ Friend Class Filesystem
 
         ' Copy directory
         Try
-            ' Shell dialogs appear only on errors. With UICancelOption.DoNothing, a user cancel
-            ' does not throw.
-            My.Computer.FileSystem.CopyDirectory(source, dest, FileIO.UIOption.OnlyErrorDialogs, FileIO.UICancelOption.DoNothing)
+            ' Shell dialogs appear only on errors. With UICancelOption.ThrowException, a user
+            ' cancel throws, so a partial copy returns False below.
+            My.Computer.FileSystem.CopyDirectory(source, dest, FileIO.UIOption.OnlyErrorDialogs, FileIO.UICancelOption.ThrowException)
         Catch ex As Exception
             Message("Filesystem.CopyDefaultProfileError", ex.Message, source, dest, MessageBoxButtons.OK, MessageBoxIcon.Error)
             PR.Common.Forms.Main.picStep3_Progress_CopyingDefaultProfile.Image = My.Resources.delete
@@ -55,9 +55,9 @@ Friend Class Filesystem
 
         ' Copy directory
         Try
-            ' Same options as the default profile copy: dialogs only on errors, and no exception
+            ' Same options as the default profile copy: dialogs only on errors, and an exception
             ' on cancel.
-            My.Computer.FileSystem.CopyDirectory(source, dest, FileIO.UIOption.OnlyErrorDialogs, FileIO.UICancelOption.DoNothing)
+            My.Computer.FileSystem.CopyDirectory(source, dest, FileIO.UIOption.OnlyErrorDialogs, FileIO.UICancelOption.ThrowException)
         Catch ex As Exception
             Message("Filesystem.CopyPublicProfileError", ex.Message, source, dest, MessageBoxButtons.OK, MessageBoxIcon.Error)
             PR.Common.Forms.Main.picStep3_Progress_CopyingPublicProfile.Image = My.Resources.delete
