@@ -68,9 +68,14 @@ Public Class LanguageTests
   End Sub
 
   <Fact>
-  Public Sub ClosingTheDialogEndsTheProgram()
+  Public Sub SelectWithNoLanguageChosenKeepsTheDialogAndClosingItEndsTheProgram()
     UseLanguages(English, WriteHebrew())
-    WhenOpen("Language", Sub(dialog) dialog.Close())
+    WhenOpen("Language", Sub(dialog)
+                           Dim chooser = DirectCast(dialog, PR.Forms.Language)
+                           chooser.cboLanguages.SelectedIndex = -1
+                           chooser.cmdSelectLanguage.PerformClick()
+                           dialog.Close()
+                         End Sub)
 
     RunProgram()
 

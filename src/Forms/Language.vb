@@ -22,6 +22,7 @@ Partial Class Language
     End Sub
 
     Private Sub cmdSelectLanguage_Click(sender As Object, e As EventArgs) Handles cmdSelectLanguage.Click
+        If cboLanguages.SelectedItem Is Nothing Then Exit Sub
         ' Set before DialogResult, because closing the dialog runs FormClosing, which turns any
         ' close without this flag into Cancel.
         UserContinued = True
