@@ -83,6 +83,21 @@ Public Class LanguageTests
   End Sub
 
   <Fact>
+  Public Sub AnItemWithAnImageIndexDrawsThatImageOfTheImageList()
+    Using combo As New PR.Controls.ImageComboBox With {.ImageList = New ImageList}, red As New Bitmap(16, 16), canvas As New Bitmap(40, 20)
+      Using g As Graphics = Graphics.FromImage(red)
+        g.Clear(Color.Red)
+      End Using
+      combo.ImageList.Images.Add(red)
+      combo.Items.Add(New PR.Controls.ImageComboItem("Flag", 0))
+      Using g As Graphics = Graphics.FromImage(canvas)
+        GetType(ComboBox).GetMethod("OnDrawItem", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(combo, {New DrawItemEventArgs(g, combo.Font, New Rectangle(0, 0, 40, 20), 0, DrawItemState.None)})
+      End Using
+      Assert.Equal(Color.Red.ToArgb(), canvas.GetPixel(8, 8).ToArgb())
+    End Using
+  End Sub
+
+  <Fact>
   Public Sub TranslationModeSavesTheTemplateAndTheLanguageAndReloadsIt()
     Dim folder As String = UseLanguages(English, WriteHebrew())
     Dim copied As String = Path.Combine(folder, Path.GetFileName(English))

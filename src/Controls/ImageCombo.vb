@@ -46,6 +46,7 @@ Partial Class ImageComboBox
         End If
         lgb = New LinearGradientBrush(rectg, itemColor, Me.BackColor, LinearGradientMode.Horizontal)
         e.Graphics.FillRectangle(lgb, rectg)
+        lgb.Dispose()
 
         lineColor = Color.Gainsboro
         e.Graphics.DrawLine(New Pen(Color.FromArgb(64, lineColor)), rectg.X, rectg.Y, rectg.Width, rectg.Y)
@@ -60,11 +61,14 @@ Partial Class ImageComboBox
             End If
         End If
 
-        If Not item.Image Is Nothing Then
-            e.Graphics.DrawImage(item.Image, rectg.X + 3, rectg.Y, item.Image.Width, item.Image.Height)
+        ' An item's own Image comes first, else its ImageIndex in the ImageList.
+        Dim image As Image = item.Image
+        If image Is Nothing AndAlso _imageList IsNot Nothing AndAlso item.ImageIndex >= 0 Then image = _imageList.Images(item.ImageIndex)
+        If Not image Is Nothing Then
+            e.Graphics.DrawImage(image, rectg.X + 3, rectg.Y, image.Width, image.Height)
             ' Text starts 2 px in, or after the image and a 3 px gap. For example, a 16 px image
             ' gives 2 + 16 + 3 = 21 px.
-            stringstartAt += item.Image.Width + 3
+            stringstartAt += image.Width + 3
         End If
 
 
