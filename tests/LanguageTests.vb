@@ -154,7 +154,6 @@ Public Class LanguageTests
                       End Sub)
 
     Click(main.lnkAbout)
-    PR.Common.Forms.About.Dispose()
     main.Close()
 
     Assert.Equal("Hebrew", shown("language"))

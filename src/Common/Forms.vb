@@ -11,9 +11,10 @@ Class Forms
     ''' </summary>
     Friend Shared Sub ShowAbout()
 
-        ' A new About form is built on each call and shown modally, owned by Main.
+        ' A new About form is built on each call, shown modally, owned by Main, then disposed.
         About = New PR.Forms.About()
         About.ShowDialog(Main)
+        About.Dispose()
 
     End Sub
 
