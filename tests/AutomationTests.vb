@@ -23,6 +23,7 @@ Public Class AutomationTests
     Assert.Contains("NewLocation: " & target, log)
     Assert.Contains("The relocation process was performed successfully.", log)
     Assert.EndsWith("Shutting down.", log.TrimEnd())
+    Assert.Equal(New Byte() {7}, PR.Utility.INI.ReadByteArray("Profiles", "Absent", 7, PR.Common.Locations.File.Automation))
   End Sub
 
   <Fact>

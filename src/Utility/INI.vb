@@ -83,10 +83,10 @@ Namespace Utility
       If fileName = "?" Then fileName = DefaultFilename
       Try
         ' Stored values are Base64 text. When the key is missing or the value cannot be decoded,
-        ' the Catch decodes the default byte's decimal text instead.
+        ' the Catch returns the default byte alone.
         Return Convert.FromBase64String(ReadString(section, key, CStr(defaultValue), fileName))
       Catch
-        Return Convert.FromBase64String(CStr(defaultValue))
+        Return New Byte() {defaultValue}
       End Try
     End Function
 
