@@ -28,7 +28,7 @@ Friend Class Path
             My.Computer.FileSystem.CopyDirectory(sourcePath, destinationPath)
             Return True
         Catch ex As Exception
-            If errorMessage IsNot Nothing Then errorMessage = ex.Message
+            errorMessage = ex.Message
             Return False
         End Try
     End Function
@@ -45,11 +45,11 @@ Friend Class Path
                 Directory.Move(sourcePath, destinationPath)
             Else
                 My.Computer.FileSystem.CopyDirectory(sourcePath, destinationPath)
-                Delete(sourcePath)
+                If Not Delete(sourcePath) Then Return False
             End If
             Return True
         Catch ex As Exception
-            If errorMessage IsNot Nothing Then errorMessage = ex.Message
+            errorMessage = ex.Message
             Return False
         End Try
     End Function
@@ -113,7 +113,7 @@ Friend Class Path
             For f As Integer = 0 To FilesPath.Length - 1
                 'Skip !template files and files without extensions (directories also)
                 If FilesPath(f).ToLower.Contains("!template.jso") = False AndAlso FilesPath(f).LastIndexOf(".", StringComparison.CurrentCultureIgnoreCase) > 0 Then
-                    If System.IO.Path.GetFileName(FilesPath(f)) Like Dirs(i) Then
+                    If System.IO.Path.GetFileName(FilesPath(f)).ToLower Like Dirs(i).ToLower Then
                         If returnFullPath Then
                             FileColl.Add(FilesPath(f))
                         Else
