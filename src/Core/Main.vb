@@ -118,7 +118,7 @@ Friend Class Main
 
         ' Classifies by major and minor version only. Without a manifest declaring support, .NET
         ' Framework reports 6.2 on Windows 8.1 and later.
-        If Environment.OSVersion.Version.Major = 6 AndAlso Environment.OSVersion.Version.Minor = 4 Then
+        If (Environment.OSVersion.Version.Major = 6 AndAlso Environment.OSVersion.Version.Minor = 4) OrElse Environment.OSVersion.Version.Major = 10 Then
             Return "Windows 10"
         ElseIf Environment.OSVersion.Version.Major = 6 AndAlso Environment.OSVersion.Version.Minor = 3 Then
             Return "Windows 8.1"
