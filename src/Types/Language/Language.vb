@@ -213,7 +213,7 @@ Namespace Types.Language
     ''' Nothing.
     ''' </summary>
     Private Function DecodeTags(text As String) As String
-      Return text.Replace("\n", Chr(13) & Chr(10)).Replace("\t", Chr(9))
+      Return text.Replace("\n", vbCrLf).Replace("\t", vbTab)
     End Function
 
 #End Region
