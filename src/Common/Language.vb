@@ -54,8 +54,7 @@ Class Language
 
         ' An empty prefix gives dotted keys such as "Main.panel1.button1", the same keys
         ' SaveTemplate writes.
-        Dim mainFormName As String = ""
-        ApplyLanguage(form, tooltipCtrl, mainFormName, _active)
+        ApplyLanguage(form, tooltipCtrl, "", _active)
 
     End Sub
 
@@ -125,10 +124,9 @@ Class Language
 
         ' Recursive named controls, reading each controls'
         ' Text or Tooltip properties.
-        Dim mainFormName As String = ""
         ' Control strings are read from the live form, not the active language. If a translation
         ' was already applied, the template holds the translated text.
-        RecurseControls(mainForm, tooltipCtrl, mainFormName, lang)
+        RecurseControls(mainForm, tooltipCtrl, "", lang)
 
         ' Save language template, overwriting any existing template.
         Utility.Serializer.SaveJson(lang, fileName, Utility.Serializer.SerializerOptions.Formatted)
@@ -161,7 +159,6 @@ Class Language
         Dim cult As String = Globalization.CultureInfo.CurrentUICulture.Name.ToLower()
 
         ' Use supplied culture name instead.
-        Dim lang As Types.Language.Language = Nothing
         ' Both sides are lower-cased, so culture matching ignores case.
         If cultureName IsNot Nothing Then cult = cultureName.ToLower()
 
@@ -249,7 +246,7 @@ Class Language
 
         ' parentName is ByVal, so each sibling subtree starts from the same prefix.
         Dim ctrl As Control
-        Dim ln1, ln2 As Types.Language.Item
+        Dim controlItem, tooltipItem As Types.Language.Item
 
         ' Recurse all controls.
         If root.Controls.Count > 0 Then
@@ -261,10 +258,10 @@ Class Language
                 If ctrl.Text.Length > 0 Then
                     ' Controls with empty Text are skipped. Control strings are not checked for
                     ' duplicate names.
-                    ln1 = New Types.Language.Item
-                    ln1.Name = parentName & ctrl.Name
-                    ln1.Text = ctrl.Text
-                    lang.ControlStrings.Add(ln1)
+                    controlItem = New Types.Language.Item
+                    controlItem.Name = parentName & ctrl.Name
+                    controlItem.Text = ctrl.Text
+                    lang.ControlStrings.Add(controlItem)
                 End If
 
                 ' Also check for tooltip text.
@@ -273,10 +270,10 @@ Class Language
                     ' in any letter case is not added again from the form.
                     If Not ContainsTooltip(lang, parentName & ctrl.Name) AndAlso
                        toolTipCtrl.GetToolTip(ctrl).Length > 0 Then
-                        ln2 = New Types.Language.Item
-                        ln2.Name = parentName & ctrl.Name
-                        ln2.Text = toolTipCtrl.GetToolTip(ctrl)
-                        lang.TooltipStrings.Add(ln2)
+                        tooltipItem = New Types.Language.Item
+                        tooltipItem.Name = parentName & ctrl.Name
+                        tooltipItem.Text = toolTipCtrl.GetToolTip(ctrl)
+                        lang.TooltipStrings.Add(tooltipItem)
                     End If
                 End If
 
