@@ -105,15 +105,15 @@ Friend Class Path
 
         Dim FileColl As New List(Of String)
         Dim FilesPath() As String
-        Dim Dirs() As String = searchPattern.Split(";"c)
+        Dim patterns() As String = searchPattern.Split(";"c)
 
-        For i As Integer = 0 To Dirs.Length - 1
-            FilesPath = Directory.GetFiles(path, Dirs(i), searchOption)
+        For i As Integer = 0 To patterns.Length - 1
+            FilesPath = Directory.GetFiles(path, patterns(i), searchOption)
 
             For f As Integer = 0 To FilesPath.Length - 1
                 'Skip !template files and files without extensions (directories also)
                 If FilesPath(f).ToLower.Contains("!template.jso") = False AndAlso FilesPath(f).LastIndexOf(".", StringComparison.CurrentCultureIgnoreCase) > 0 Then
-                    If System.IO.Path.GetFileName(FilesPath(f)).ToLower Like Dirs(i).ToLower Then
+                    If System.IO.Path.GetFileName(FilesPath(f)).ToLower Like patterns(i).ToLower Then
                         If returnFullPath Then
                             FileColl.Add(FilesPath(f))
                         Else
