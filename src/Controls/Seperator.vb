@@ -117,7 +117,7 @@ Friend Class Seperator
         ' The measured caption width decides where the right-hand line starts. For example, a 60
         ' px caption gives a line from x = 68 to Width, while the left line spans 0 to 7 and the
         ' caption sits at x = 10.
-        Dim sngWidth As SizeF = e.Graphics.MeasureString(_TextString, Me.Font)
+        Dim textSize As SizeF = e.Graphics.MeasureString(_TextString, Me.Font)
         e.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
         If _Alignment = AlignmentFlag.Horizontal Then
             Select Case _seperatorStyle
@@ -126,11 +126,11 @@ Friend Class Seperator
                     ' light one gives an etched look.
                     e.Graphics.DrawLine(New Pen(_darkColor), 0, 8, 7, 8)
                     e.Graphics.DrawLine(New Pen(_lightColor), 0, 9, 7, 9)
-                    e.Graphics.DrawLine(New Pen(_darkColor), sngWidth.Width + 8, 8, Me.Width, 8)
-                    e.Graphics.DrawLine(New Pen(_lightColor), sngWidth.Width + 8, 9, Me.Width, 9)
+                    e.Graphics.DrawLine(New Pen(_darkColor), textSize.Width + 8, 8, Me.Width, 8)
+                    e.Graphics.DrawLine(New Pen(_lightColor), textSize.Width + 8, 9, Me.Width, 9)
                 Case StyleFlag.WindowsXP
                     e.Graphics.DrawLine(New Pen(SystemColors.ActiveBorder), 0, 8, 7, 8)
-                    e.Graphics.DrawLine(New Pen(SystemColors.ActiveBorder), sngWidth.Width + 8, 8, Me.Width, 8)
+                    e.Graphics.DrawLine(New Pen(SystemColors.ActiveBorder), textSize.Width + 8, 8, Me.Width, 8)
             End Select
             e.Graphics.DrawString(_TextString, Me.Font, New SolidBrush(Color.Black), 10, 2)
         Else
