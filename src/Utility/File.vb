@@ -23,10 +23,7 @@ Namespace Utility
       ' raising.
       If fileName Is Nothing OrElse fileName.Length = 0 Then Return False
       Try
-        Dim f As System.IO.FileInfo = New System.IO.FileInfo(fileName)
-        Dim b As Boolean = f.Exists
-        f = Nothing
-        Return b
+        Return New System.IO.FileInfo(fileName).Exists
       Catch ex As Exception
         Return False
       End Try
@@ -50,12 +47,10 @@ Namespace Utility
       ' Image.FromFile keeps the file locked until it is disposed. Copying into a new Bitmap and
       ' disposing the original frees the file while the returned image stays usable.
       Try
-        Dim bmp As Bitmap
         Dim newImage As Image = Image.FromFile(fileName)
-        bmp = New Bitmap(newImage)
-        Dim result As Image = bmp
+        Dim bmp As New Bitmap(newImage)
         newImage.Dispose()
-        Return result
+        Return bmp
 
       Catch ex As Exception
         Return Nothing

@@ -8,8 +8,7 @@ Namespace Utility
       If text Is Nothing Then Return 3
       If text.Length = 0 Then Return 3
 
-      Dim numberOfLines As Integer = 1
-      numberOfLines = text.Split({vbCrLf}, StringSplitOptions.None).Length + 1
+      Dim numberOfLines As Integer = text.Split({vbCrLf}, StringSplitOptions.None).Length + 1
 
       If numberOfLines < 8 Then numberOfLines = 8
       Return numberOfLines

@@ -56,10 +56,8 @@ Namespace Utility
 
     Friend Shared Function ReadInteger(section As String, key As String, defaultValue As Integer, Optional fileName As String = "?") As Integer
       If fileName = "?" Then fileName = DefaultFilename
-      Dim Result As Integer = defaultValue
       ' The API returns defaultValue when the key or the file is missing.
-      Result = GetPrivateProfileInt(section, key, defaultValue, fileName)
-      Return Result
+      Return GetPrivateProfileInt(section, key, defaultValue, fileName)
     End Function
 
     Friend Shared Function ReadDecimal(section As String, key As String, defaultValue As Decimal, Optional fileName As String = "?") As Decimal
