@@ -138,7 +138,7 @@ Friend Class Main
         Dim dlg As FolderBrowserDialog
         Dim folder As String = Me.txtStep2_Location.Text
         ' A missing or mistyped path starts the dialog from the MyComputer special folder instead.
-        If Not PR.Utility.Path.Exists((folder)) Then folder = Environment.GetFolderPath(Environment.SpecialFolder.MyComputer)
+        If Not PR.Utility.Path.Exists(folder) Then folder = Environment.GetFolderPath(Environment.SpecialFolder.MyComputer)
 
         dlg = New FolderBrowserDialog() With {
                 .Description = PR.Common.Language.Active.GetMessageString("Location.dlgFolder.Description", "Select the folder that all future-created user profiles will be created in.").Replace("|", vbCrLf),
@@ -378,7 +378,6 @@ Friend Class Main
             ' Under UAC a non-elevated token is not in the Administrator role, so this is False
             ' until the program is run elevated.
             IsAdmin = p.IsInRole(System.Security.Principal.WindowsBuiltInRole.Administrator)
-            p = Nothing
         End If
         Return IsAdmin
     End Function
