@@ -563,7 +563,7 @@ Namespace Controls
             Set(value As String)
                 _button2Text = value
                 Button2.Visible = value.Length > 0
-                Button2.Text() = value
+                Button2.Text = value
                 UpdateButtonPositions()
             End Set
         End Property

@@ -25,9 +25,7 @@ Partial Class ImageComboBox
         ' edit area.
         If e.Index = -1 Then Exit Sub
 
-        Dim r As Rectangle = e.Bounds
-
-        Dim rectg As Rectangle = New Rectangle(r.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
+        Dim rectg As Rectangle = e.Bounds
         Dim item As ImageComboItem = CType(Items(e.Index), ImageComboItem)
         Dim lgb As LinearGradientBrush
         Dim itemColor As Color
